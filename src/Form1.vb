@@ -94,8 +94,10 @@ Public Class Form1
         MyGraphics.Clear(Me.BackColor)
         MyGraphics.FillRectangle(lgb, 0, 0, Me.Width, Me.Height)
         ListBox1.ForeColor = Color.FromArgb(160, Drawing.Color.MidnightBlue)
-        ' The panel starts fully open at alpha 180, the value the animations expect.
+        ' The panel starts fully open at 120 px and alpha 180, the values the animations expect,
+        ' whatever size the form's font scaling gave it.
         Panel1.BackColor = Drawing.Color.FromArgb(180, Panel1.BackColor)
+        Panel1.Height = 120
     End Sub
 
 
@@ -125,8 +127,8 @@ Public Class Form1
                         Button1.Enabled = True
                     Else
                         Button1.Enabled = False
-                        Panel1.Show()
                     End If
+                    Panel1.Show()
                 Else
                     MessageBox.Show("Файлът " & currentdir & "/main.html не съществува!")
                     Button1.Visible = False
