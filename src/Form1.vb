@@ -93,6 +93,8 @@ Public Class Form1
         Color.LightBlue, Color.DodgerBlue)
         MyGraphics.Clear(Me.BackColor)
         MyGraphics.FillRectangle(lgb, 0, 0, Me.Width, Me.Height)
+        lgb.Dispose()
+        MyGraphics.Dispose()
         ListBox1.ForeColor = Color.FromArgb(160, Drawing.Color.MidnightBlue)
         ' The panel starts fully open at 120 px and alpha 180, the values the animations expect,
         ' whatever size the form's font scaling gave it.
@@ -198,7 +200,9 @@ Public Class Form1
         e.Graphics.FillRectangle(lgb, 0, 0, Me.Width, Me.Height)
 
         e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-        e.Graphics.DrawString("Уроци:", New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular), Drawing.Brushes.MidnightBlue, 4, 7)
+        Dim captionFont As New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular)
+        e.Graphics.DrawString("Уроци:", captionFont, Drawing.Brushes.MidnightBlue, 4, 7)
+        captionFont.Dispose()
         lgb.Dispose()
     End Sub
 
