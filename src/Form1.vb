@@ -103,7 +103,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ListBox1_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         Dim chval As Boolean = True
         Try
             ' SelectedItem is Nothing when the selection is cleared. The exception marks that case
