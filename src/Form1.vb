@@ -104,16 +104,16 @@ Public Class Form1
 
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim chval As Boolean = True
+        Dim hasSelection As Boolean = True
         Try
             ' SelectedItem is Nothing when the selection is cleared. The exception marks that case
             ' so nothing is loaded.
             ListBox1.SelectedItem.ToString()
         Catch ex As NullReferenceException
-            chval = False
+            hasSelection = False
         End Try
 
-        If chval Then
+        If hasSelection Then
             ' Lesson folders are numbered from 1. The first line of articles.artl opens data/1, so
             ' line order must match folder numbers.
             currentdir = "data/" & ListBox1.SelectedIndex + 1
