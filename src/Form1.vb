@@ -30,15 +30,13 @@ Public Class Form1
 
         If Panel1.Height > 24 Then
             If Panel1.BackColor.A > 20 Then
-                Dim alpha As Object
-                alpha = Panel1.BackColor.A
                 Panel1.Height -= 12
                 ' Keep the back button 8 px below the panel as it shrinks.
                 Button1.Top = Panel1.Top + Panel1.Height + 8
                 ' Each tick cuts 12 px and 20 alpha, so from 120 px and alpha 180 both limits are
                 ' reached together after 8 ticks: 24 px and alpha 20. The guard keeps the alpha at
                 ' least 1, inside FromArgb's 0-255 range.
-                Panel1.BackColor = Color.FromArgb(alpha - 20, Drawing.Color.Lavender)
+                Panel1.BackColor = Color.FromArgb(Panel1.BackColor.A - 20, Drawing.Color.Lavender)
             End If
         Else
             Button1.Visible = True
@@ -54,12 +52,10 @@ Public Class Form1
 
         If Panel1.Height < 120 Then
             If Panel1.BackColor.A < 180 Then
-                Dim alpha As Object
-                alpha = Panel1.BackColor.A
                 Panel1.Height += 12
                 ' This mirrors the collapse: 8 ticks take the menu from 24 px and alpha 20 back to
                 ' 120 px and alpha 180. At most 179 + 20 reaches FromArgb.
-                Panel1.BackColor = Color.FromArgb(alpha + 20, Drawing.Color.Lavender)
+                Panel1.BackColor = Color.FromArgb(Panel1.BackColor.A + 20, Drawing.Color.Lavender)
             End If
         Else
             ' Set the alpha to exactly 180, the value the collapse starts from.
